@@ -40,6 +40,7 @@ Partial Class formMain
         Me.EsciToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ScriptToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GeneraToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GeneraPHPPerWordpressToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.VisualizzaSQLToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ApriCartellaProgettiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -181,7 +182,7 @@ Partial Class formMain
         '
         'ScriptToolStripMenuItem
         '
-        Me.ScriptToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneraToolStripMenuItem, Me.VisualizzaSQLToolStripMenuItem, Me.ApriCartellaProgettiToolStripMenuItem})
+        Me.ScriptToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GeneraToolStripMenuItem, Me.GeneraPHPPerWordpressToolStripMenuItem, Me.VisualizzaSQLToolStripMenuItem, Me.ApriCartellaProgettiToolStripMenuItem})
         Me.ScriptToolStripMenuItem.Enabled = False
         Me.ScriptToolStripMenuItem.Name = "ScriptToolStripMenuItem"
         Me.ScriptToolStripMenuItem.Size = New System.Drawing.Size(46, 20)
@@ -192,6 +193,12 @@ Partial Class formMain
         Me.GeneraToolStripMenuItem.Name = "GeneraToolStripMenuItem"
         Me.GeneraToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
         Me.GeneraToolStripMenuItem.Text = "Genera PHP"
+        '
+        'GeneraPHPPerWordpressToolStripMenuItem
+        '
+        Me.GeneraPHPPerWordpressToolStripMenuItem.Name = "GeneraPHPPerWordpressToolStripMenuItem"
+        Me.GeneraPHPPerWordpressToolStripMenuItem.Size = New System.Drawing.Size(183, 22)
+        Me.GeneraPHPPerWordpressToolStripMenuItem.Text = "Genera PHP per Wordpress"
         '
         'VisualizzaSQLToolStripMenuItem
         '
@@ -350,6 +357,7 @@ Partial Class formMain
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents ScriptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GeneraToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GeneraPHPPerWordpressToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents chkDot As System.Windows.Forms.CheckBox
     Friend WithEvents VisualizzaSQLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem

@@ -206,7 +206,7 @@ Public Class formMain
             End Select
             SQL = SQL & BR
             SQL = SQL & "PRIMARY KEY(" & FieldDay & "," & FieldMonth & ")"
-            SQL = SQL & BR & ") TYPE=MYISAM;" & BR
+            SQL = SQL & BR & ") ENGINE=MYISAM;" & BR
             WriteLineToFile(SQLFileName, SQL)
 
             '=================== PASSA ALL'INSERIMENTO DELLE FRASI ===================
@@ -435,7 +435,7 @@ Public Class formMain
         End If
     End Sub
 
-    Private Sub GeneraPHPPerWordpressToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GeneraPHPPerWordpressToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneraPHPPerWordpressToolStripMenuItem.Click
         Dim Filename As String
         Dim BR As String = Environment.NewLine ' importante per creare a capo
         Dim code As String = ""

@@ -61,12 +61,10 @@ Module variabili
     Public Function EscapeSQL(ByVal text As String) As String
 
         ' Backslashes are doubled first so the ones added by later steps stay single. "l'ora_50%"
-        ' becomes "l''ora\_50\%".
+        ' becomes "l''ora_50%".
         text = Replace(text, "\", "\\")
         text = Replace(text, """", "\""")
         text = Replace(text, "'", "''")
-        text = Replace(text, "%", "\%")
-        text = Replace(text, "_", "\_")
         text = Replace(text, Environment.NewLine, "\r\n")
 
         Return (text)
