@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Threading
-
 ''' <summary>
 ''' Drives the program's forms as a user would: all tests run on one thread of their own (under Mono,
 ''' Windows Forms posts the BackgroundWorker's completion to the thread that made the first control),

@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 ''' <summary>One test a job, through formMain as the program starts it.</summary>
 Public Class JobTests
 
