@@ -49,12 +49,13 @@ Public Class JobTests
                      NewProject(main, "esiste")
                      File.Delete(Path.Combine(Projects, "nuova.p4d"))
                      Dim texts = Answer(AddressOf main.NuovoSQLToolStripMenuItem.PerformClick,
-                                        Sub(dialog)
+                                        Sub(f)
+                                            Dim dialog As formNewTable = f
                                             Fill(dialog, "", "nuova")
-                                            DirectCast(dialog, formNewTable).btnOK.PerformClick()
+                                            dialog.btnOK.PerformClick()
                                             Fill(dialog, "altra", "esiste")
-                                            DirectCast(dialog, formNewTable).btnOK.PerformClick()
-                                            DirectCast(dialog, formNewTable).btnESC.PerformClick()
+                                            dialog.btnOK.PerformClick()
+                                            dialog.btnESC.PerformClick()
                                         End Sub)
                      Assert.Equal({"Compilare tutti i campi", "Nome progetto già esistente. Scegliere un nome diverso"}, texts)
                      Assert.False(NewSQL)
