@@ -458,7 +458,7 @@ Public Class formMain
         code = code & "$query=""SELECT "".$P4D_TABLE_PHRASE."" FROM "".$P4D_TABLE_NAME."" WHERE "".$P4D_TABLE_DAY.""="".$giorno."" AND "".$P4D_TABLE_MONTH.""="".$mese;" & BR & BR
 
         code = code & "// eseguo la query per wordpress" & BR
-        code = code & "$frase=$wpdb->get_results($query);" & BR
+        code = code & "$frase=$wpdb->get_row($query);" & BR
         code = code & "echo $frase->$P4D_TABLE_PHRASE;" & BR & BR
         code = code & "?>"
 

@@ -170,6 +170,7 @@ Public Class JobTests
                              Assert.Contains("$P4D_" & name & ";", php)
                          Next
                      Next
+                     Assert.Contains("$frase=$wpdb->get_row($query);", File.ReadAllText(Path.Combine(Projects, "script.php")))
                  End Sub)
     End Sub
 
