@@ -25,7 +25,7 @@ Public Class formMain
 
         myRegistry = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ExtProject, True)
         If myRegistry Is Nothing Then
-            Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(ExtProject)
+            Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(ExtProject).Close()
             myRegistry = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ExtProject, True)
             myRegistry.SetValue("", "Phrase4Date_MySQL_Generator.Project", Microsoft.Win32.RegistryValueKind.String)
             myRegistry.SetValue("Content Type", "text/xml", Microsoft.Win32.RegistryValueKind.String)
@@ -37,26 +37,28 @@ Public Class formMain
 
         myRegistry = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Phrase4Date_MySQL_Generator.Project\shell\open\command")
         If myRegistry Is Nothing Then
-            myRegistry = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project")
+            Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project").Close()
             myRegistry = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Phrase4Date_MySQL_Generator.Project", True)
             myRegistry.SetValue("", ProjectFileTypeDescription, Microsoft.Win32.RegistryValueKind.String)
             myRegistry.Close()
-            myRegistry = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project\shell")
-            myRegistry = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project\shell\open")
+            Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project\shell").Close()
+            Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project\shell\open").Close()
             myRegistry = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project\shell\open\command")
         End If
+        myRegistry.Close()
         myRegistry = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Phrase4Date_MySQL_Generator.Project\shell\open\command", True)
         myRegistry.SetValue("", """" & MyPath & "\Phrase4Date_MySQL_Generator.exe"" ""%1""")
         myRegistry.Close()
 
         myRegistry = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Phrase4Date_MySQL_Generator.Project\DefaultIcon")
         If myRegistry Is Nothing Then
-            myRegistry = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project")
+            Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project").Close()
             myRegistry = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Phrase4Date_MySQL_Generator.Project", True)
             myRegistry.SetValue("", ProjectFileTypeDescription, Microsoft.Win32.RegistryValueKind.String)
             myRegistry.Close()
             myRegistry = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("Phrase4Date_MySQL_Generator.Project\DefaultIcon")
         End If
+        myRegistry.Close()
         myRegistry = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("Phrase4Date_MySQL_Generator.Project\DefaultIcon", True)
         myRegistry.SetValue("", """" & MyPath & "\Phrase4Date_MySQL_Generator.exe""")
         myRegistry.Close()
@@ -230,6 +232,9 @@ Public Class formMain
                 e.Cancel = True
             Else
                 SaveLastPhraseAndProject()
+                Do While BGW.IsBusy
+                    Application.DoEvents()
+                Loop
             End If
         End If
     End Sub
@@ -240,6 +245,9 @@ Public Class formMain
             ' salvataggio ultima frase scritta
             If txtText.TextLength > 0 Then
                 ' se ho scritto qualcosa e non ho ancora inserito la frase, me lo faccio notare
+                Do While BGW.IsBusy
+                    Application.DoEvents()
+                Loop
                 If MessageBox.Show("Vuoi salvare l'ultima frase che hai scritto e che non hai inserito?", "Salvataggio", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then AddPhrase()
             End If
 
@@ -416,6 +424,7 @@ Public Class formMain
             File.WriteAllText(fName, code)
         Catch
             MessageBox.Show("Si è verificato un errore durante la creazione dello script", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End Try
 
         If File.Exists(fName) Then
@@ -466,6 +475,8 @@ Public Class formMain
         Try
             File.WriteAllText(Filename, code)
         Catch
+            MessageBox.Show("Si è verificato un errore durante la creazione dello script", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End Try
         ' controllo se il file è stato creato
         If File.Exists(Filename) Then

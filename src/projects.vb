@@ -26,8 +26,11 @@ Public Class projects
         ' FileMode.Create overwrites an existing file.
         Dim fs As FileStream = New FileStream(File, FileMode.Create)
         Dim xs As XmlSerializer = New XmlSerializer(Me.GetType())
-        xs.Serialize(fs, Me)
-        fs.Close()
+        Try
+            xs.Serialize(fs, Me)
+        Finally
+            fs.Close()
+        End Try
 
     End Sub
 

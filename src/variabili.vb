@@ -52,6 +52,9 @@ Module variabili
         name = Replace(name, " ", "_")
         name = Replace(name, "\", "_")
         name = Replace(name, "/", "_")
+        For Each c As Char In ":*?""<>|"
+            name = Replace(name, c, "_")
+        Next
         If Not ext.StartsWith(".") Then ext = "." & ext
 
         Return (name & ext)

@@ -141,7 +141,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Sub LeavingAsksAndSavesTheOptions()
+    Sub LeavingAsksAndSavesTheLastPhraseAndTheOptions()
         WithMain(Sub(main)
                      NewProject(main, "uscita")
                      main.chkDot.Checked = False
@@ -149,10 +149,11 @@ Public Class JobTests
                      Assert.Equal({"Sei sicuro di voler uscire?"}, Answer(AddressOf main.EsciToolStripMenuItem.PerformClick, Reply(DialogResult.No)))
                      Assert.True(main.Visible)
                      Assert.Equal({"Sei sicuro di voler uscire?", "Vuoi salvare l'ultima frase che hai scritto e che non hai inserito?"},
-                                  Answer(AddressOf main.Close, Reply(DialogResult.Yes), Reply(DialogResult.No)))
+                                  Answer(AddressOf main.Close, Reply(DialogResult.Yes), Reply(DialogResult.Yes)))
                      Assert.True(main.IsDisposed)
+                     Assert.False(main.BGW.IsBusy)
                      Assert.False(ReadProject("uscita").projectAddDot)
-                     Assert.Empty(Inserts("uscita"))
+                     Assert.Equal({"INSERT INTO phrase4date VALUES (1,1,'non aggiunta');"}, Inserts("uscita"))
                  End Sub)
     End Sub
 

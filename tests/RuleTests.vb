@@ -5,6 +5,7 @@ Public Class RuleTests
     Sub ValidFileNameLowersAndReplacesSpacesAndSlashesAndDotsTheExtension()
         Assert.Equal("my_table_a_b.p4d", ValidFileName(" My Table/a\b ", ".p4d"))
         Assert.Equal("x.sql", ValidFileName("x", "sql"))
+        Assert.Equal("a_b_c_.p4d", ValidFileName("a:b?c*", ".p4d"))
     End Sub
 
     <Fact>
