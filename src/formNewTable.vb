@@ -8,9 +8,8 @@ Public Class formNewTable
         Me.cmbFieldPhraseType.Items.Add("Varchar(100)")
         Me.cmbFieldPhraseType.Items.Add("Varchar(255)")
         Me.cmbFieldPhraseType.Items.Add("Text")
-        ' Index 3 is "Text". The items follow the FieldType order, so the selected index maps
-        ' straight to an enum value.
-        Me.cmbFieldPhraseType.SelectedIndex = 3
+        ' The items follow the FieldType order, so the selected index maps straight to an enum value.
+        Me.cmbFieldPhraseType.SelectedIndex = FieldType.Text
         Me.txtTableName.Text = TableName
         Me.txtFieldDayName.Text = FieldDay
         Me.txtFieldMonthName.Text = FieldMonth
