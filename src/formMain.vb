@@ -186,8 +186,7 @@ Public Class formMain
             '=================== STAMPO L'SQL IN UN FILE ===================
             SetTxtPhraseMaxLength()
             SQLFileName = MyPath & "\projects\" & ValidFileName(ProjectName, ExtSQL)
-            Dim Writer As FileStream = File.Create(SQLFileName)
-            Writer.Close()
+            File.Create(SQLFileName).Close()
 
             Dim SQL As String = ""
             SQL = "-- Generato da " & Application.ProductName & " ver." & Application.ProductVersion & BR
@@ -321,8 +320,7 @@ Public Class formMain
         GroupBox1.Enabled = True
 
         ' imposto giorno e mese iniziali non come Valore ma come Impostazione attuale del datetime picker
-        Dim d As New Date(1980, Project.projectLastMonth, Project.projectLastDay)
-        date4Text.Value = d
+        date4Text.Value = New Date(1980, Project.projectLastMonth, Project.projectLastDay)
         txtText.Text = ""
         txtText.Focus()
     End Sub
@@ -446,7 +444,6 @@ Public Class formMain
 
     Private Sub GeneraPHPPerWordpressToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneraPHPPerWordpressToolStripMenuItem.Click
         Dim Filename As String
-        Dim BR As String = Environment.NewLine ' importante per creare a capo
         Dim code As String = ""
 
         code = code & "<?" & BR
